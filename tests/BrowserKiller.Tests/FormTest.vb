@@ -1,0 +1,164 @@
+Imports System.IO
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Base of the tests: the program's own form (My.Forms.FrmMain, as OnCreateMainForm hands it on) under
+''' a temporary HOME, with default settings, an empty usage folder and stand-in browsers made from
+''' /bin/sleep. Message boxes are answered from a WinForms timer and their texts kept in lstMessages.
+''' </summary>
+Public MustInherit Class FormTest
+    Implements IDisposable
+
+    ''' <summary>
+    ''' 一時 HOME（テスト実行中のみ）
+    ''' </summary>
+    Protected Shared ReadOnly strHome As String = Path.Combine(Path.GetTempPath(), "browserkiller-test-" & Guid.NewGuid.ToString("N"))
+
+    ''' <summary>
+    ''' 使用時間ファイルの保存場所
+    ''' </summary>
+    Protected Shared ReadOnly strUsageFolder As String = Path.Combine(strHome, ".local", "share", "Brarovex-Software", "BrowserKiller")
+
+    ''' <summary>
+    ''' 表示されたメッセージボックスの文言
+    ''' </summary>
+    Protected lstMessages As New List(Of String)
+
+    ''' <summary>
+    ''' メッセージボックスへの応答
+    ''' </summary>
+    Protected enmAnswer As DialogResult = DialogResult.OK
+
+    Private lstBrowsers As New List(Of Process)
+    Private frmTarget As Global.BrowserKiller.FrmMain
+
+    Shared Sub New()
+        ' Mono reads XDG_DATA_HOME and XDG_CONFIG_HOME at each call, so settings and usage files go here.
+        Environment.SetEnvironmentVariable("HOME", strHome)
+        Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(strHome, ".local", "share"))
+        Environment.SetEnvironmentVariable("XDG_CONFIG_HOME", Path.Combine(strHome, ".config"))
+    End Sub
+
+    Protected Sub New()
+        Settings.Reset()
+        If Directory.Exists(strUsageFolder) Then Directory.Delete(strUsageFolder, True)
+    End Sub
+
+    ''' <summary>
+    ''' My.Settings of the program
+    ''' </summary>
+    Friend ReadOnly Property Settings As Global.BrowserKiller.My.MySettings
+        Get
+            Return Global.BrowserKiller.My.MySettings.Default
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The program's main form, shown as at the start (Load runs here) with the settings saved by an earlier run.
+    ''' </summary>
+    Protected Function OpenForm() As Global.BrowserKiller.FrmMain
+        Settings.Save()
+        frmTarget = Global.BrowserKiller.My.MyProject.Forms.FrmMain
+        frmTarget.Show()
+        Application.DoEvents()
+        Return frmTarget
+    End Function
+
+    ''' <summary>
+    ''' Starts a stand-in browser: a copy of /bin/sleep under the process name strName.
+    ''' </summary>
+    Protected Function StartBrowser(ByVal strName As String, Optional ByVal strCopyOf As String = "/bin/sleep",
+                                    Optional ByVal strArgs As String = "300") As Process
+        Dim strFolder As String = Path.Combine(strHome, "browsers")
+        Directory.CreateDirectory(strFolder)
+        Dim strFile As String = Path.Combine(strFolder, strName)
+        If Not File.Exists(strFile) Then
+            File.Copy(strCopyOf, strFile)
+            Process.Start("chmod", "+x " & strFile).WaitForExit()
+        End If
+        Dim prcBrowser As Process = Process.Start(New ProcessStartInfo(strFile, strArgs) With {.UseShellExecute = False})
+        lstBrowsers.Add(prcBrowser)
+        Return prcBrowser
+    End Function
+
+    ''' <summary>
+    ''' Starts a 100 ms WinForms timer. Each tick answers open message boxes with enmAnswer, keeping their
+    ''' texts, then calls fncTick; the timer stops when fncTick returns True or after intSeconds.
+    ''' </summary>
+    Protected Sub StartTimer(ByVal fncTick As Func(Of Boolean), Optional ByVal intSeconds As Integer = 20)
+        Dim dteLimit As Date = Now.AddSeconds(intSeconds)
+        Dim tmrTick As New Timer With {.Interval = 100}
+        AddHandler tmrTick.Tick,
+            Sub()
+                tmrTick.Stop()
+                AnswerMessageBoxes()
+                If fncTick() OrElse Now > dteLimit Then
+                    tmrTick.Dispose()
+                Else
+                    tmrTick.Start()
+                End If
+            End Sub
+        tmrTick.Start()
+    End Sub
+
+    ''' <summary>
+    ''' Clicks 監視開始 and stays inside the monitoring loop until fncDone returns True (or intSeconds pass),
+    ''' then clicks 監視終了. Returns whether fncDone was met.
+    ''' </summary>
+    Protected Function Monitor(ByVal fncDone As Func(Of Boolean), Optional ByVal intSeconds As Integer = 20) As Boolean
+        Dim blnDone As Boolean = False
+        StartTimer(Function()
+                       blnDone = fncDone()
+                       If blnDone OrElse Not frmTarget.btnEnd.Enabled Then
+                           frmTarget.btnEnd.PerformClick()
+                           Return True
+                       End If
+                       Return False
+                   End Function, intSeconds)
+        frmTarget.btnStart.PerformClick()
+        Return blnDone
+    End Function
+
+    ''' <summary>
+    ''' Waits, pumping messages, until fncDone returns True or intSeconds pass.
+    ''' </summary>
+    Protected Function WaitFor(ByVal fncDone As Func(Of Boolean), Optional ByVal intSeconds As Integer = 10) As Boolean
+        Dim dteLimit As Date = Now.AddSeconds(intSeconds)
+        Do Until fncDone()
+            If Now > dteLimit Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Status text of the browser row intIndex
+    ''' </summary>
+    Protected Function Status(ByVal intIndex As Integer) As String
+        Return frmTarget.DgvList.Rows(intIndex).Cells(3).Value.ToString
+    End Function
+
+    Private Sub AnswerMessageBoxes()
+        For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToList
+            If frmOpen.GetType.Name <> "MessageBoxForm" Then Continue For
+            Dim fldFlags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
+            lstMessages.Add(CStr(frmOpen.GetType.GetField("msgbox_text", fldFlags).GetValue(frmOpen)))
+            For Each btnAnswer As Button In CType(frmOpen.GetType.GetField("buttons", fldFlags).GetValue(frmOpen), Button())
+                If btnAnswer IsNot Nothing AndAlso btnAnswer.DialogResult = enmAnswer Then btnAnswer.PerformClick()
+            Next
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each prcBrowser As Process In lstBrowsers
+            If Not prcBrowser.HasExited Then prcBrowser.Kill()
+        Next
+        If frmTarget IsNot Nothing AndAlso Not frmTarget.IsDisposed Then
+            frmTarget.Dispose()
+        End If
+    End Sub
+
+End Class
