@@ -1178,7 +1178,7 @@ Public Class FrmMain
 
                 ' Newest first, then the grid's browser order through browser_sortkey.
                 dvDateView.Sort = "date desc,browser_sortkey"
-                dgvDay.Columns(2).Visible = False
+                dgvDay.Columns("browser_sortkey").Visible = False
                 ' No rows left after filtering.
                 If dgvDay.RowCount = 0 Then
                     SYTATIAMsg.Info("該当期間の使用時間は記録されていません", MessageBoxButtons.OK)
@@ -1198,7 +1198,7 @@ Public Class FrmMain
 
                 dvDateView.RowFilter = strFilter
                 dvDateView.Sort = "date desc,browser_sortkey"
-                dgvMonth.Columns(2).Visible = False
+                dgvMonth.Columns("browser_sortkey").Visible = False
                 dgvMonth.AlternatingRowsDefaultCellStyle.BackColor = Color.Lavender
             ElseIf rdoSumYear.Checked Then
                 ' 年単位で集計する場合
@@ -1210,7 +1210,7 @@ Public Class FrmMain
 
                 dvDateView.RowFilter = strFilter
                 dvDateView.Sort = "date desc,browser_sortkey"
-                dgvYear.Columns(2).Visible = False
+                dgvYear.Columns("browser_sortkey").Visible = False
                 dgvYear.AlternatingRowsDefaultCellStyle.BackColor = Color.Lavender
 
             End If

@@ -22,6 +22,11 @@ Public MustInherit Class FormTest
     Protected Shared ReadOnly strUsageFolder As String = Path.Combine(strHome, ".local", "share", "Brarovex-Software", "BrowserKiller")
 
     ''' <summary>
+    ''' 今年の使用時間ファイル
+    ''' </summary>
+    Protected Shared ReadOnly strYearFile As String = Path.Combine(strUsageFolder, "BrowserKiller" & Now.Year)
+
+    ''' <summary>
     ''' 表示されたメッセージボックスの文言
     ''' </summary>
     Protected lstMessages As New List(Of String)
@@ -32,6 +37,7 @@ Public MustInherit Class FormTest
     Protected enmAnswer As DialogResult = DialogResult.OK
 
     Private lstBrowsers As New List(Of Process)
+    Private lstTimers As New List(Of Timer)
     Private frmTarget As Global.BrowserKiller.FrmMain
 
     Shared Sub New()
@@ -90,6 +96,7 @@ Public MustInherit Class FormTest
     Protected Sub StartTimer(ByVal fncTick As Func(Of Boolean), Optional ByVal intSeconds As Integer = 20)
         Dim dteLimit As Date = Now.AddSeconds(intSeconds)
         Dim tmrTick As New Timer With {.Interval = 100}
+        lstTimers.Add(tmrTick)
         AddHandler tmrTick.Tick,
             Sub()
                 tmrTick.Stop()
@@ -135,6 +142,14 @@ Public MustInherit Class FormTest
     End Function
 
     ''' <summary>
+    ''' Writes a usage file of the year strYear with the given lines.
+    ''' </summary>
+    Protected Sub WriteUsage(ByVal strYear As String, ByVal ParamArray strLines() As String)
+        Directory.CreateDirectory(strUsageFolder)
+        File.WriteAllText(Path.Combine(strUsageFolder, "BrowserKiller" & strYear), String.Join(vbCrLf, strLines) & vbCrLf)
+    End Sub
+
+    ''' <summary>
     ''' Status text of the browser row intIndex
     ''' </summary>
     Protected Function Status(ByVal intIndex As Integer) As String
@@ -144,21 +159,21 @@ Public MustInherit Class FormTest
     Private Sub AnswerMessageBoxes()
         For Each frmOpen As Form In Application.OpenForms.Cast(Of Form).ToList
             If frmOpen.GetType.Name <> "MessageBoxForm" Then Continue For
-            Dim fldFlags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic
-            lstMessages.Add(CStr(frmOpen.GetType.GetField("msgbox_text", fldFlags).GetValue(frmOpen)))
-            For Each btnAnswer As Button In CType(frmOpen.GetType.GetField("buttons", fldFlags).GetValue(frmOpen), Button())
-                If btnAnswer IsNot Nothing AndAlso btnAnswer.DialogResult = enmAnswer Then btnAnswer.PerformClick()
-            Next
+            ' Mono's message box keeps its text in msgbox_text. Setting DialogResult closes it with that answer.
+            lstMessages.Add(CStr(frmOpen.GetType.GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frmOpen)))
+            frmOpen.DialogResult = enmAnswer
         Next
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        For Each tmrTick As Timer In lstTimers
+            tmrTick.Dispose()
+        Next
         For Each prcBrowser As Process In lstBrowsers
             If Not prcBrowser.HasExited Then prcBrowser.Kill()
         Next
-        If frmTarget IsNot Nothing AndAlso Not frmTarget.IsDisposed Then
-            frmTarget.Dispose()
-        End If
+        ' Disposes the default instance, whether a test opened it or clsSaveTime created it.
+        Global.BrowserKiller.My.MyProject.Forms.FrmMain = Nothing
     End Sub
 
 End Class
