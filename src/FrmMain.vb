@@ -75,7 +75,7 @@ Public Class FrmMain
     ''' <remarks></remarks>
     Private Const ERR_MSG As String = "エラー発生"
     Private Const TIMER_FINISHED As String = "自動的に終了しました。"
-    Private Const RESTART_LIMIT As String = "(X分まで再起動できません。)"
+    Private Const RESTART_LIMIT As String = "(Xまで再起動できません。)"
     Private Const STOP_MONITORING As String = "ブラウザ終了に失敗したため、監視を中止しました。"
     Private Const TRY_KILL As String = "ブラウザ終了に失敗したため、強制終了を試しました。"
     Private Const KEEP_MONITORING As String = "監視中です（ブラウザの終了は行いません）"

@@ -5,8 +5,8 @@ Imports System.Reflection
 
 ''' <summary>
 ''' Base of the tests: the program's own form (My.Forms.FrmMain, as OnCreateMainForm hands it on) under
-''' a temporary HOME, with default settings, an empty usage folder and stand-in browsers made from
-''' /bin/sleep. Message boxes are answered from a WinForms timer and their texts kept in lstMessages.
+''' a temporary HOME, with default settings, an empty usage folder and stand-in browsers. Message boxes
+''' are answered from a WinForms timer with enmAnswer, and their texts kept in lstMessages.
 ''' </summary>
 Public MustInherit Class FormTest
     Implements IDisposable
@@ -35,6 +35,11 @@ Public MustInherit Class FormTest
     ''' メッセージボックスへの応答
     ''' </summary>
     Protected enmAnswer As DialogResult = DialogResult.OK
+
+    ''' <summary>
+    ''' 表示されたバルーン（タイトルと文言）
+    ''' </summary>
+    Protected lstBalloons As New List(Of String)
 
     Private lstBrowsers As New List(Of Process)
     Private lstTimers As New List(Of Timer)
@@ -66,23 +71,36 @@ Public MustInherit Class FormTest
     ''' </summary>
     Protected Function OpenForm() As Global.BrowserKiller.FrmMain
         Settings.Save()
+        ' Answers message boxes for the whole test, also those shown inside another timer's tick.
+        StartTimer(Function() False, 3600)
         frmTarget = Global.BrowserKiller.My.MyProject.Forms.FrmMain
+        AddHandler frmTarget.NotifyIcon1.BalloonTipShown,
+            Sub() lstBalloons.Add(frmTarget.NotifyIcon1.BalloonTipTitle & " " & frmTarget.NotifyIcon1.BalloonTipText)
         frmTarget.Show()
         Application.DoEvents()
         Return frmTarget
     End Function
 
     ''' <summary>
-    ''' Starts a stand-in browser: a copy of /bin/sleep under the process name strName.
+    ''' Runs the program's start (My.Application.Run) until the main form closes; fncTick drives the form from
+    ''' a WinForms timer as in StartTimer. Settings are saved by the program on exit.
+    ''' </summary>
+    Protected Sub RunProgram(ByVal fncTick As Func(Of Global.BrowserKiller.FrmMain, Boolean))
+        Settings.Save()
+        StartTimer(Function() False, 3600)
+        StartTimer(Function() fncTick(Global.BrowserKiller.My.MyProject.Forms.FrmMain))
+        Global.BrowserKiller.My.MyProject.Application.Run(New String() {})
+    End Sub
+
+    ''' <summary>
+    ''' Starts a stand-in browser: a copy of strCopyOf (/bin/sleep) under the process name strName.
     ''' </summary>
     Protected Function StartBrowser(ByVal strName As String, Optional ByVal strCopyOf As String = "/bin/sleep",
                                     Optional ByVal strArgs As String = "300") As Process
-        Dim strFolder As String = Path.Combine(strHome, "browsers")
-        Directory.CreateDirectory(strFolder)
-        Dim strFile As String = Path.Combine(strFolder, strName)
+        Dim strFile As String = Path.Combine(strHome, "browsers", Path.GetFileName(strCopyOf), strName)
         If Not File.Exists(strFile) Then
+            Directory.CreateDirectory(Path.GetDirectoryName(strFile))
             File.Copy(strCopyOf, strFile)
-            Process.Start("chmod", "+x " & strFile).WaitForExit()
         End If
         Dim prcBrowser As Process = Process.Start(New ProcessStartInfo(strFile, strArgs) With {.UseShellExecute = False})
         lstBrowsers.Add(prcBrowser)
@@ -99,13 +117,8 @@ Public MustInherit Class FormTest
         lstTimers.Add(tmrTick)
         AddHandler tmrTick.Tick,
             Sub()
-                tmrTick.Stop()
                 AnswerMessageBoxes()
-                If fncTick() OrElse Now > dteLimit Then
-                    tmrTick.Dispose()
-                Else
-                    tmrTick.Start()
-                End If
+                If fncTick() OrElse Now > dteLimit Then tmrTick.Stop()
             End Sub
         tmrTick.Start()
     End Sub
@@ -116,29 +129,17 @@ Public MustInherit Class FormTest
     ''' </summary>
     Protected Function Monitor(ByVal fncDone As Func(Of Boolean), Optional ByVal intSeconds As Integer = 20) As Boolean
         Dim blnDone As Boolean = False
+        Dim dteLimit As Date = Now.AddSeconds(intSeconds)
         StartTimer(Function()
                        blnDone = fncDone()
-                       If blnDone OrElse Not frmTarget.btnEnd.Enabled Then
+                       If blnDone OrElse Now > dteLimit OrElse Not frmTarget.btnEnd.Enabled Then
                            frmTarget.btnEnd.PerformClick()
                            Return True
                        End If
                        Return False
-                   End Function, intSeconds)
+                   End Function, intSeconds + 10)
         frmTarget.btnStart.PerformClick()
         Return blnDone
-    End Function
-
-    ''' <summary>
-    ''' Waits, pumping messages, until fncDone returns True or intSeconds pass.
-    ''' </summary>
-    Protected Function WaitFor(ByVal fncDone As Func(Of Boolean), Optional ByVal intSeconds As Integer = 10) As Boolean
-        Dim dteLimit As Date = Now.AddSeconds(intSeconds)
-        Do Until fncDone()
-            If Now > dteLimit Then Return False
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        Loop
-        Return True
     End Function
 
     ''' <summary>

@@ -1,31 +1,39 @@
 ''' <summary>
-''' Job 1: the start opens FrmMain with every control restored from My.Settings.
+''' Job 1: the program's start opens FrmMain with every control restored from My.Settings.
 ''' </summary>
 Public Class StartTest
     Inherits FormTest
 
     <Fact>
-    Public Sub Start_RestoresGridAndVersion()
+    Public Sub Start_OpensMainFormRestoredFromSettings()
         Settings.Timer_Firefox = "1 分"
         Settings.Timer_Opera = "7 分"
         Settings.Target_Safari = False
+        Settings.Exit_Mode = False
+        Settings.Balloon_Regular1 = 9
+        Dim frmShown As Global.BrowserKiller.FrmMain = Nothing
+        Dim strRows() As String = Nothing
+        Dim strTabs() As String = Nothing
 
-        Dim frm = OpenForm()
+        RunProgram(Function(frm)
+                       frmShown = frm
+                       strRows = frm.DgvList.Rows.Cast(Of DataGridViewRow).Select(
+                           Function(dgr) String.Join(" ", dgr.Cells.Cast(Of DataGridViewCell).Select(Function(dgc) dgc.Value))).ToArray
+                       strTabs = frm.tabMain.TabPages.Cast(Of TabPage).Select(Function(tab) tab.Text).ToArray
+                       frm.Close()
+                       Return True
+                   End Function)
 
-        Assert.Equal(6, frm.DgvList.Rows.Count)
-        For intRow As Integer = 0 To 5
-            Assert.Equal(frm.strProgramTitle(intRow), frm.DgvList.Rows(intRow).Cells(1).Value)
-        Next
-        Assert.Equal({"Internet Explorer", "Google Chrome", "Firefox", "Safari", "Opera Internet Browser", "Microsoft Edge"}, frm.strProgramTitle)
-        Assert.Equal(17, frm.colTimer.Items.Count)
-        Assert.Equal("1 分", frm.DgvList.Rows(2).Cells(2).Value)
-        Assert.Equal("15 分", frm.DgvList.Rows(4).Cells(2).Value)
-        Assert.Equal("15 分", Settings.Timer_Opera)
-        Assert.Equal(False, frm.DgvList.Rows(3).Cells(0).Value)
-        Assert.False(frm.chkShowSafari.Checked)
-        Assert.Matches("^Ver \d+\.\d+\.\d+\.\d+$", frm.lblVer.Text)
-        Assert.True(frm.rdoNormalExit.Checked)
-        Assert.True(frm.chkBalloon.Checked)
+        Assert.Equal({"True Internet Explorer 15 分 ", "True Google Chrome 15 分 ", "True Firefox 1 分 ",
+                      "False Safari 15 分 ", "True Opera Internet Browser 15 分 ", "True Microsoft Edge 15 分 "}, strRows)
+        Assert.Equal("ブラウザキラー", frmShown.Text)
+        Assert.Matches("^Ver \d+\.\d+\.\d+\.\d+$", frmShown.lblVer.Text)
+        Assert.Equal(17, frmShown.colTimer.Items.Count)
+        Assert.Equal({"ブラウザ監視", "使用時間", "設定変更"}, strTabs)
+        Assert.True(frmShown.rdoCrashExit.Checked)
+        Assert.Equal(9D, frmShown.nmcRegular1.Value)
+        Assert.False(frmShown.chkShowSafari.Checked)
+        Assert.NotNull(frmShown.NotifyIcon1.Icon)
     End Sub
 
 End Class

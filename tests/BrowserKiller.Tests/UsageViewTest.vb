@@ -51,7 +51,6 @@ Public Class UsageViewTest
     <Fact>
     Public Sub ShowTime_NothingToShow_Tells()
         Dim frm = OpenUsageTab()
-        StartTimer(Function() False)
 
         frm.dtpFrom.Value = New Date(2026, 10, 1)
         frm.dtpTo.Value = New Date(2026, 10, 31)
