@@ -214,9 +214,10 @@ Public Class FrmMain
             If Me.Visible Then
                 Me.WindowState = FormWindowState.Normal
             End If
-            ' When the click is raised, btnStart_Click returns only after monitoring stops, so
-            ' Load stays inside the monitoring loop until then.
-            Call btnStart.PerformClick()
+            ' Called directly, as a click on the hidden button of a form kept in the tray is ignored.
+            ' btnStart_Click returns only after monitoring stops, so Load stays inside the monitoring
+            ' loop until then.
+            Call btnStart_Click(btnStart, EventArgs.Empty)
         End If
     End Sub
 
@@ -737,7 +738,9 @@ Public Class FrmMain
                             ' selection restarts the countdown.
                             strEndTime(intIndex) = DgvList.Rows(intIndex).Cells(2).Value.ToString
 
-                            If Not blnExitFlg Then
+                            ' An expired lockout has just cleared dteEndTime, so no count is shown
+                            ' until the next round starts a new countdown.
+                            If Not blnExitFlg AndAlso dteEndTime(intIndex) <> Nothing Then
                                 ' 前回のコメントと異なっていれば処理を行う
                                 If My.Settings.Balloon Then
 
@@ -894,11 +897,17 @@ Public Class FrmMain
                         ShowBalloon(DgvList.Rows(intIndex).Cells(1).Value.ToString, TRY_KILL)
                         DgvList.Rows(intIndex).Cells(3).Value = TRY_KILL
                         For Each Work As Process In entHwnds
-                            Dim hwnd As Process = Process.GetProcessById(Work.Id)
-                            If hwnd.CloseMainWindow() = False Then
-                                ' Kill is attempted only where CloseMainWindow returns False.
-                                hwnd.Kill()
-                            End If
+                            ' A process that has exited since the search throws here and is
+                            ' skipped.
+                            Try
+                                Dim hwnd As Process = Process.GetProcessById(Work.Id)
+                                If hwnd.CloseMainWindow() = False Then
+                                    ' Kill is attempted only where CloseMainWindow returns False.
+                                    hwnd.Kill()
+                                End If
+                            Catch Ex As ArgumentException
+                            Catch Ex As InvalidOperationException
+                            End Try
                         Next
                     End If
                 End If
@@ -1080,6 +1089,7 @@ Public Class FrmMain
         sb2 = New System.Drawing.SolidBrush(tabPage.ForeColor)
         e.Graphics.DrawString(strTab, tabPage.Font, sb2, e.Bounds, stringFormat)
         sb2.Dispose()
+        stringFormat.Dispose()
 
     End Sub
 
@@ -1216,7 +1226,8 @@ Public Class FrmMain
             End If
 
         Catch ex1 As IOException
-            ' 何もしない
+            ' ReadFile passes on the error of a missing usage folder: nothing has been recorded yet.
+            SYTATIAMsg.Info("該当期間の使用時間は記録されていません", MessageBoxButtons.OK)
         Catch ex2 As Exception
             SYTATIAMsg.Err(ERR_MSG, ex2, MessageBoxButtons.OK)
         End Try
@@ -1474,13 +1485,14 @@ Public Class FrmMain
 
     Private Sub NotifyIconMenuItemStart_Click(sender As System.Object, e As System.EventArgs) _
         Handles NotifyIconMenuItemStart.Click
-        Me.btnStart.PerformClick()
+        ' The handlers are called directly: a click on a button of the hidden form is ignored.
+        Call btnStart_Click(btnStart, EventArgs.Empty)
     End Sub
 
 
     Private Sub NotifyIconMenuItemStop_Click(sender As System.Object, e As System.EventArgs) _
             Handles NotifyIconMenuItemStop.Click
-        Me.btnEnd.PerformClick()
+        Call btnEnd_Click(btnEnd, EventArgs.Empty)
     End Sub
 
     Private Sub NotifyIconMenuItemExit_Click(sender As System.Object, e As System.EventArgs) _

@@ -143,6 +143,19 @@ Public MustInherit Class FormTest
     End Function
 
     ''' <summary>
+    ''' Pumps messages until fncDone returns True, for at most 5 seconds.
+    ''' </summary>
+    Protected Function WaitFor(ByVal fncDone As Func(Of Boolean)) As Boolean
+        Dim dteLimit As Date = Now.AddSeconds(5)
+        Do Until fncDone()
+            If Now > dteLimit Then Return False
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>
     ''' Writes a usage file of the year strYear with the given lines.
     ''' </summary>
     Protected Sub WriteUsage(ByVal strYear As String, ByVal ParamArray strLines() As String)

@@ -8,6 +8,7 @@ Public Class MonitoringTest
 
     Private Const FINISHED As String = "自動的に終了しました。"
     Private Const KEEP_MONITORING As String = "監視中です（ブラウザの終了は行いません）"
+    Private Const TRY_KILL As String = "ブラウザ終了に失敗したため、強制終了を試しました。"
 
     ''' <summary>
     ''' A stand-in browser that ignores SIGTERM, so CloseMainWindow never closes it.
@@ -67,8 +68,11 @@ Public Class MonitoringTest
     End Sub
 
     <Fact>
-    Public Sub TrayMenu_StartsAndStopsMonitoring()
+    Public Sub TrayMenu_StartsAndStopsMonitoring_WhileHiddenInTray()
+        Settings.Show_Not_Taskbar = True
         Dim frm = OpenForm()
+        frm.WindowState = FormWindowState.Minimized
+        Assert.True(WaitFor(Function() Not frm.Visible))
         Dim blnRunning As Boolean = False
         StartTimer(Function()
                        blnRunning = frm.btnEnd.Enabled AndAlso Not frm.btnStart.Enabled AndAlso
@@ -136,20 +140,37 @@ Public Class MonitoringTest
     End Sub
 
     <Fact>
-    Public Sub CloseFailure_TryKill_TellsAndGoesOn()
+    Public Sub CloseFailure_TryKill_TellsAndGoesOn_EvenIfOneHasExited()
         Settings.EndFailure = False
         Settings.Timer_Chrome = "すぐに終了"
-        StartRefusingChrome()
+        Dim prcStaying = StartRefusingChrome()
+        ' A second one under a shell, which reaps it at once when it ends; this process never knew it as a child.
+        StartBrowser("sh", "/bin/sh", "-c '""$0"" -c ""$1"" & wait' " & prcStaying.StartInfo.FileName &
+                     " ""trap '' TERM; while :; do sleep 1; done""")
+        Dim prcLeaving As Process = Nothing
+        Assert.True(WaitFor(Function()
+                                prcLeaving = Process.GetProcessesByName("chrome").FirstOrDefault(Function(prc) prc.Id <> prcStaying.Id)
+                                Return prcLeaving IsNot Nothing
+                            End Function))
         Dim frm = OpenForm()
         Dim blnStillMonitoring As Boolean = False
+        ' It exits after the last search found it, while the failure balloon shows.
+        AddHandler frm.NotifyIcon1.BalloonTipShown,
+            Sub()
+                If frm.NotifyIcon1.BalloonTipText = TRY_KILL AndAlso Directory.Exists("/proc/" & prcLeaving.Id) Then
+                    prcLeaving.Kill()
+                    WaitFor(Function() Not Directory.Exists("/proc/" & prcLeaving.Id))
+                End If
+            End Sub
 
         Assert.True(Monitor(Function()
                                 blnStillMonitoring = frm.btnEnd.Enabled
-                                Return Status(1) = "ブラウザ終了に失敗したため、強制終了を試しました。"
+                                Return Status(1) = TRY_KILL
                             End Function, 90))
 
         Assert.True(blnStillMonitoring)
-        Assert.Contains("Google Chrome ブラウザ終了に失敗したため、強制終了を試しました。", lstBalloons)
+        Assert.Empty(lstMessages)
+        Assert.Contains("Google Chrome " & TRY_KILL, lstBalloons)
     End Sub
 
     <Fact>
@@ -191,14 +212,16 @@ Public Class MonitoringTest
     End Sub
 
     <Fact>
-    Public Sub AutoStart_StartsMonitoringOnLoad()
+    Public Sub AutoStart_StartsMonitoringOnLoad_StartingMinimizedInTray()
         Settings.Auto_Start = True
+        Settings.Show_Not_Taskbar = True
+        Global.BrowserKiller.My.MyProject.Forms.FrmMain.WindowState = FormWindowState.Minimized
         Dim blnMonitoring As Boolean = False
         StartTimer(Function()
                        Dim frmLoading = Global.BrowserKiller.My.MyProject.Forms.FrmMain
                        If Not frmLoading.btnEnd.Enabled Then Return False
-                       blnMonitoring = True
-                       frmLoading.btnEnd.PerformClick()
+                       blnMonitoring = Not frmLoading.Visible
+                       frmLoading.NotifyIconMenuItemStop.PerformClick()
                        Return True
                    End Function)
 

@@ -87,19 +87,6 @@ Public Class SettingsTrayTest
             frm.NotifyIcon1, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
     End Sub
 
-    ''' <summary>
-    ''' Pumps messages until fncDone returns True, for at most 5 seconds.
-    ''' </summary>
-    Private Function WaitFor(ByVal fncDone As Func(Of Boolean)) As Boolean
-        Dim dteLimit As Date = Now.AddSeconds(5)
-        Do Until fncDone()
-            If Now > dteLimit Then Return False
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        Return True
-    End Function
-
     <Fact>
     Public Sub Close_WhileMonitoring_AsksAndCancelKeepsBoth()
         Dim frm = OpenForm()
