@@ -42,7 +42,7 @@ Partial Class FrmMain
         Me.NotifyIconMenuItemStart = New System.Windows.Forms.ToolStripMenuItem()
         Me.NotifyIconMenuItemStop = New System.Windows.Forms.ToolStripMenuItem()
         Me.NotifyIconMenuItemExit = New System.Windows.Forms.ToolStripMenuItem()
-        Me.Button1 = New System.Windows.Forms.Button()
+        Me.btnSetting = New System.Windows.Forms.Button()
         Me.tabMain = New System.Windows.Forms.TabControl()
         Me.tabKiller = New System.Windows.Forms.TabPage()
         Me.DgvList = New System.Windows.Forms.DataGridView()
@@ -247,15 +247,15 @@ Partial Class FrmMain
         Me.NotifyIconMenuItemExit.Size = New System.Drawing.Size(122, 22)
         Me.NotifyIconMenuItemExit.Text = "終了"
         '
-        'Button1
+        'btnSetting
         '
-        Me.Button1.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Button1.Location = New System.Drawing.Point(371, 246)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(130, 36)
-        Me.Button1.TabIndex = 11
-        Me.Button1.Text = "設定"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.btnSetting.Font = New System.Drawing.Font("MS UI Gothic", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.btnSetting.Location = New System.Drawing.Point(371, 246)
+        Me.btnSetting.Name = "btnSetting"
+        Me.btnSetting.Size = New System.Drawing.Size(130, 36)
+        Me.btnSetting.TabIndex = 11
+        Me.btnSetting.Text = "設定"
+        Me.btnSetting.UseVisualStyleBackColor = True
         '
         'tabMain
         '
@@ -1065,7 +1065,7 @@ Partial Class FrmMain
         Me.ClientSize = New System.Drawing.Size(713, 422)
         Me.Controls.Add(Me.pnlTitle)
         Me.Controls.Add(Me.tabMain)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.btnSetting)
         Me.Controls.Add(Me.lblWarningMessage)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
         Me.Icon = CType(resources.GetObject("$this.Icon"), System.Drawing.Icon)
@@ -1121,7 +1121,7 @@ Partial Class FrmMain
     Friend WithEvents picAppIcon As System.Windows.Forms.PictureBox
     Friend WithEvents lblTitle As System.Windows.Forms.Label
     Friend WithEvents NotifyIcon1 As System.Windows.Forms.NotifyIcon
-    Friend WithEvents Button1 As System.Windows.Forms.Button
+    Friend WithEvents btnSetting As System.Windows.Forms.Button
     Friend WithEvents tabMain As System.Windows.Forms.TabControl
     Friend WithEvents tabKiller As System.Windows.Forms.TabPage
     Friend WithEvents tabSetting As System.Windows.Forms.TabPage

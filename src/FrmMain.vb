@@ -970,7 +970,7 @@ Public Class FrmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub DataGridView1_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As EventArgs) _
+    Private Sub DgvList_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As EventArgs) _
         Handles DgvList.CurrentCellDirtyStateChanged
         Try
             ' Commit resolves through the imported DataGridViewDataErrorContexts. Committing at
@@ -1010,7 +1010,7 @@ Public Class FrmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As EventArgs) _
+    Private Sub FrmMain_Resize(ByVal sender As Object, ByVal e As EventArgs) _
         Handles Me.Resize
         Try
             ' Minimizing in tray-only mode hides the window. The Activated handler also removes it
@@ -1471,7 +1471,7 @@ Public Class FrmMain
     ''' <param name="sender"></param>
     ''' <param name="e"></param>
     ''' <remarks></remarks>
-    Private Sub DataGridView1_CellEnter(sender As Object, e As DataGridViewCellEventArgs) _
+    Private Sub DgvList_CellEnter(sender As Object, e As DataGridViewCellEventArgs) _
             Handles DgvList.CellEnter
         If TypeOf Me.DgvList.Columns(e.ColumnIndex) Is DataGridViewComboBoxColumn Then
             ' Sending F4 opens the combo list as soon as the cell is entered, so one click picks a
