@@ -2,7 +2,6 @@ Imports System.ComponentModel
 Imports System.IO
 Imports BrarovexSoftwareCore
 Imports Microsoft.VisualBasic.FileIO
-Imports System.Windows.Forms.DataGridViewDataErrorContexts
 Imports System.Threading
 
 ''' <summary>
@@ -973,10 +972,9 @@ Public Class FrmMain
     Private Sub DgvList_CurrentCellDirtyStateChanged(ByVal sender As Object, ByVal e As EventArgs) _
         Handles DgvList.CurrentCellDirtyStateChanged
         Try
-            ' Commit resolves through the imported DataGridViewDataErrorContexts. Committing at
-            ' once stores a checkbox or combo change in the cell immediately, so settings and the
-            ' running loop see it without leaving the cell.
-            DgvList.CommitEdit(Commit)
+            ' Committing at once stores a checkbox or combo change in the cell immediately, so
+            ' settings and the running loop see it without leaving the cell.
+            DgvList.CommitEdit(DataGridViewDataErrorContexts.Commit)
             ' Rows 0 to 5 map to the browsers in the same order used in Load.
             My.Settings.Target_IE = (DgvList.Rows(0).Cells(0).Value.ToString)
             My.Settings.Target_Chrome = (DgvList.Rows(1).Cells(0).Value.ToString)
