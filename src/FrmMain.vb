@@ -653,10 +653,10 @@ Public Class FrmMain
                 End If
 
                 ' プログラムの個数分処理を行う（通常は1つしか見つからない）
-                Dim entHwnds As Process() = Process.GetProcessesByName(ProgramName(intIndex))
+                Dim prcBrowsers As Process() = Process.GetProcessesByName(ProgramName(intIndex))
 
                 '指定したプログラムのプロセス(各種ブラウザ)が見つかった時
-                For Each Work As Process In entHwnds
+                For Each prcBrowser As Process In prcBrowsers
 
                     Application.DoEvents()
                     blnProgramFinished = True
@@ -807,18 +807,18 @@ Public Class FrmMain
 
                             ' GetProcessById throws when the process has already exited. The empty
                             ' Catch skips that process.
-                            Dim hwnd As Process = Process.GetProcessById(Work.Id)
+                            Dim prcTarget As Process = Process.GetProcessById(prcBrowser.Id)
                             ' Exit_Mode True only asks the main window to close. The browser may
                             ' still stay open, and the retry rounds then keep asking.
                             If My.Settings.Exit_Mode Then
                                 'クロームは丁寧にタイトルバーのバツで終了しよう！
-                                If hwnd.CloseMainWindow() = False Then
+                                If prcTarget.CloseMainWindow() = False Then
                                 End If
                             Else
                                 ' In forced mode, Kill is used when CloseMainWindow reports no
                                 ' main window or a failed request.
-                                If hwnd.CloseMainWindow() = False Then
-                                    hwnd.Kill()
+                                If prcTarget.CloseMainWindow() = False Then
+                                    prcTarget.Kill()
                                 End If
                             End If
 
@@ -847,7 +847,7 @@ Public Class FrmMain
 
                 '各ブラウザが終了したら再検索を終了する
                 '既にプロセスは終了されている or 今回のタイマーが終了した後の場合終了する
-                If entHwnds.Length = 0 Or blnExitFlg = False Then
+                If prcBrowsers.Length = 0 Or blnExitFlg = False Then
                     ' Retrying stops when nothing is left or nothing was due to close. Otherwise
                     ' the scan repeats to catch leftover or relaunched instances.
                     Exit For
@@ -883,9 +883,9 @@ Public Class FrmMain
             ' attempts.
             If lngTimerCount >= 201 Then
 
-                Dim entHwnds As Process() = Process.GetProcessesByName(ProgramName(intIndex))
+                Dim prcBrowsers As Process() = Process.GetProcessesByName(ProgramName(intIndex))
                 '各ブラウザが終了していなければ失敗時の動作を行う
-                If entHwnds.Length <> 0 Then
+                If prcBrowsers.Length <> 0 Then
                     If My.Settings.EndFailure Then
                         ShowBalloon(DgvList.Rows(intIndex).Cells(1).Value.ToString, STOP_MONITORING)
                         DgvList.Rows(intIndex).Cells(3).Value = STOP_MONITORING
@@ -895,14 +895,14 @@ Public Class FrmMain
                     Else
                         ShowBalloon(DgvList.Rows(intIndex).Cells(1).Value.ToString, TRY_KILL)
                         DgvList.Rows(intIndex).Cells(3).Value = TRY_KILL
-                        For Each Work As Process In entHwnds
+                        For Each prcBrowser As Process In prcBrowsers
                             ' A process that has exited since the search throws here and is
                             ' skipped.
                             Try
-                                Dim hwnd As Process = Process.GetProcessById(Work.Id)
-                                If hwnd.CloseMainWindow() = False Then
+                                Dim prcTarget As Process = Process.GetProcessById(prcBrowser.Id)
+                                If prcTarget.CloseMainWindow() = False Then
                                     ' Kill is attempted only where CloseMainWindow returns False.
-                                    hwnd.Kill()
+                                    prcTarget.Kill()
                                 End If
                             Catch Ex As ArgumentException
                             Catch Ex As InvalidOperationException
