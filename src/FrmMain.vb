@@ -447,7 +447,7 @@ Public Class FrmMain
                         ' In a custom format, "/" becomes the current culture's date separator.
                         ' This key and the stored rows must use the same separator.
                         Dim strNow As String = Now.ToString("yyyy/MM/dd")
-                        Dim Date_TimeValue1 As Date
+                        Dim dteUsageTime As Date
 
                         ' The first pass that sees a checked row starts the usage interval at now.
                         If dteProgramLastExecute(intCount) = Nothing Then dteProgramLastExecute(intCount) = Now
@@ -489,10 +489,10 @@ Public Class FrmMain
                                     ' The stored "HH:mm:ss" text is parsed as a time on day one
                                     ' and grows by the seconds since the last pass. For example,
                                     ' "00:10:00" plus 1.4 s is written back as "00:10:01".
-                                    Date_TimeValue1 = Date.Parse("0001/01/01 " + drdSaveTime(0)(3).ToString)
-                                    Date_TimeValue1 = Date_TimeValue1.AddSeconds(
+                                    dteUsageTime = Date.Parse("0001/01/01 " + drdSaveTime(0)(3).ToString)
+                                    dteUsageTime = dteUsageTime.AddSeconds(
                                         DateTime.Now.Subtract(dteProgramLastExecute(intCount)).TotalSeconds)
-                                    .Item(3) = Date_TimeValue1.ToString("HH:mm:ss")
+                                    .Item(3) = dteUsageTime.ToString("HH:mm:ss")
                                 End With
 
                             Catch Ex As ArgumentOutOfRangeException
@@ -500,9 +500,9 @@ Public Class FrmMain
                                 With drdSaveTime(0)
                                     ' Reached only when AddSeconds falls outside the Date range.
                                     ' The row then gains a single second instead.
-                                    Date_TimeValue1 = Date.Parse("0001/01/01 " + drdSaveTime(0)(3).ToString)
-                                    Date_TimeValue1 = Date_TimeValue1.AddSeconds(1)
-                                    .Item(3) = Date_TimeValue1.ToString("HH:mm:ss")
+                                    dteUsageTime = Date.Parse("0001/01/01 " + drdSaveTime(0)(3).ToString)
+                                    dteUsageTime = dteUsageTime.AddSeconds(1)
+                                    .Item(3) = dteUsageTime.ToString("HH:mm:ss")
                                 End With
 
                             End Try

@@ -268,9 +268,9 @@ Public Class clsSaveTime
         Dim dtbReturn As DataTable
         Dim dtrSum As DataRow
         Dim dtrFrom As DataRow()
-        Dim DateSpan As TimeSpan
-        Dim TimeSpan As TimeSpan
-        Dim DateTime As Date
+        Dim tspSum As TimeSpan
+        Dim tspTime As TimeSpan
+        Dim dteTime As Date
 
         '箱作成
         dtbReturn = dtCsv.Clone
@@ -298,7 +298,7 @@ Public Class clsSaveTime
             For Each strProgName As String In FrmMain.strProgramTitle
 
                 'クリア
-                DateSpan = New TimeSpan(0, 0, 0)
+                tspSum = New TimeSpan(0, 0, 0)
 
                 'データ抽出(月ごと)
                 If enmReadSpan = enmGetReadSpan.MONTH Then
@@ -317,9 +317,9 @@ Public Class clsSaveTime
                 For Each drFrom As DataRow In dtrFrom
                     ' Only the time of day is taken, so each stored value must be under 24 hours.
                     ' For example, 01:30:00 plus 00:45:10 gives 02:15:10.
-                    DateTime = Date.Parse(drFrom("time").ToString)
-                    TimeSpan = New TimeSpan(DateTime.Hour, DateTime.Minute, DateTime.Second)
-                    DateSpan += TimeSpan
+                    dteTime = Date.Parse(drFrom("time").ToString)
+                    tspTime = New TimeSpan(dteTime.Hour, dteTime.Minute, dteTime.Second)
+                    tspSum += tspTime
                 Next
 
                 'データ入力
@@ -344,7 +344,7 @@ Public Class clsSaveTime
 
                 ' Days are folded into the hours. One day, 2 hours and 5 minutes is written as
                 ' 26:05:00, and the hours may exceed two digits.
-                dtrSum.Item("time") = ((DateSpan.Hours + DateSpan.Days * 24).ToString("00") & ":" & DateSpan.Minutes.ToString("00") & ":" & DateSpan.Seconds.ToString("00"))
+                dtrSum.Item("time") = ((tspSum.Hours + tspSum.Days * 24).ToString("00") & ":" & tspSum.Minutes.ToString("00") & ":" & tspSum.Seconds.ToString("00"))
                 dtbReturn.Rows.Add(dtrSum)
             Next
 
